@@ -646,6 +646,12 @@ Partial Public Class frmMT1070
 
     Public Const C_FILE_MyXML As String = "\Ini\MT1070_顧客カード発行.xml"
 
+    Public Enum 処理Mode
+        新規
+        変更
+        再発行
+    End Enum
+
     Private menmMode As 処理Mode = 処理Mode.新規
 
     ''XML設定項目
@@ -654,10 +660,7 @@ Partial Public Class frmMT1070
 
     Private mblnCancel As Boolean = True
     Private mintOutCard As Integer = 0
-
-    ''カードリーダ制御DLL
-    Private Declare Function crwOpenPort Lib "PCardRW32.dll" (ByVal iPortNo As Short, ByVal lBaudRate As Integer, ByVal lpDataBit As String, ByVal lpParity As String) As Short
-    Private Declare Function crwClosePort Lib "PCardRW32.dll" (ByVal iPortNo As Short) As Short
+    Private mblnFirstTrack As Integer = 0      '1:トラック設定(MS/AS)済み
 
     Public Shared gshtPort As Short
 

@@ -509,6 +509,7 @@ Partial Public Class frmMT1070
                 lblMessage.Text = ""
             Else
                 With gobjKmf
+                    txtDataItem1.Text = .mlngCCd.ToString.PadLeft(txtDataItem1.MaxLength, "0"c)
                     txtDataItem2.Text = .mudtKMF(0).mintPOINT.ToString.PadLeft(txtDataItem2.MaxLength, "0"c)
                     txtDataItem3.Text = .mudtKMF(0).mintNYUKAI.ToString.PadLeft(txtDataItem3.MaxLength, "0"c)
                     txtDataItem4.Text = .mudtKMF(0).mintUDATE.ToString.PadLeft(txtDataItem4.MaxLength, "0"c)
@@ -686,5 +687,106 @@ Partial Public Class frmMT1070
             Return "顧客番号の最大値の取得に失敗しました。"
         End If
         Return ""
+    End Function
+
+    '-------------------------------------------------------------
+    '機能　：　カードデータ項目と印字内容を初期値に戻す
+    '引数　：　なし
+    '返り値：　0 ⇒ 正常、0以外 ⇒ 設定ファイルの印字レイアウトが不正
+    '-------------------------------------------------------------
+    Private Function InitTextBox() As Integer
+        If mudtMyIni.XmlPrint Is Nothing OrElse mudtMyIni.XmlPrint.Length < 5 Then
+            Return 1
+        End If
+        Array.Copy(mudtMyIni.XmlPrint, mudtPrint, Math.Min(mudtMyIni.XmlPrint.Length, mudtPrint.Length))
+
+        With Me
+            .txtDataItem1.Text = "1".PadLeft(.txtDataItem1.MaxLength, "0"c)
+            .txtDataItem2.Text = "0".PadLeft(.txtDataItem2.MaxLength, "0"c)
+            .txtDataItem3.Text = Now.ToString("yyyyMMdd")
+            .txtDataItem4.Text = "0".PadLeft(.txtDataItem4.MaxLength, "0"c)
+            .txtDataItem5.Text = "1".PadLeft(.txtDataItem5.MaxLength, "0"c)
+            .txtDataItem6.Text = "0".PadLeft(.txtDataItem6.MaxLength, "0"c)
+            .lblKMF_NM.Text = ""
+            .txtPrint2.Text = mudtPrint(1).strData
+            .txtPrint3.Text = mudtPrint(2).strData
+            .txtPrint4.Text = mudtPrint(3).strData
+            .txtPrint5.Text = mudtPrint(4).strData
+            .txtPrint6.Text = mudtPrint(5).strData
+        End With
+
+        Try
+            CopyToPrintString()
+        Catch
+            Return 2
+        End Try
+        Return 0
+    End Function
+
+    '-------------------------------------------------------------
+    '機能　：　ヘッドパネルにプログラム・会社・端末・担当者を表示
+    '-------------------------------------------------------------
+    Private Sub Init_HeadPanel()
+        With CntHP
+            .mstrPGMID = gstrPGMID
+            .mstrTitle = Me.Text
+            .mstrVER = gstrVER
+            .mstr名称 = gstrIni名称
+            .mstr端末名称 = gstrIni端末名称
+            .mstr担当者 = Format(glngIni担当者, "00000")
+        End With
+    End Sub
+
+    '-------------------------------------------------------------
+    '機能　：　ファンクションキーパネルの初期表示
+    '-------------------------------------------------------------
+    Private Sub Init_FuncPanel()
+        InitFuncButtonDisp()
+    End Sub
+
+    '-------------------------------------------------------------
+    '機能　：　カードリーダにコマンドを１つ送り、応答を受け取る
+    '引数　：　strCmd コマンド、strParam パラメータ
+    '　　　　：　strMsgA エラーセンス、strCmdSts コマンドステータス("90" ⇒ 正常)、strRcvDat レスポンスデータ
+    '返り値：　DLL の戻り値 (RET_CRW_xxx)
+    '-------------------------------------------------------------
+    Private Function SendCmd(ByVal strCmd As String, ByVal strParam As String, ByRef strMsgA As String, ByRef strCmdSts As String, ByRef strRcvDat As String) As Short
+        Dim bpCOMSTS As IntPtr
+        Dim bpERRSEN As IntPtr
+        Dim bpResDATA As IntPtr
+        Dim shtRet As Short
+
+        ' パラメータの長さは DLL に渡すバイト数 (Ansi)。Mono では Declare の String 引数の書き戻しが
+        ' 全角文字で失敗するため、lstrlenA ではなく同じ Ansi (Encoding.Default) で数える
+        shtRet = crwSendCommandRR(gshtPort, 0, 5000, 30000, 1, strCmd, strParam, System.Text.Encoding.Default.GetByteCount(strParam), bpCOMSTS, bpERRSEN, bpResDATA)
+        strCmdSts = BstrToString(bpCOMSTS)
+        strMsgA = BstrToString(bpERRSEN)
+        strRcvDat = BstrToString(bpResDATA)
+        Return shtRet
+    End Function
+
+    'DLL が返した BSTR を文字列にして解放する
+    Private Function BstrToString(ByVal bstr As IntPtr) As String
+        If bstr = IntPtr.Zero Then Return ""
+        BstrToString = Runtime.InteropServices.Marshal.PtrToStringAnsi(bstr, SysStringByteLen(bstr))
+        SysFreeString(bstr)
+    End Function
+
+    '-------------------------------------------------------------
+    '機能　：　カードリーダの状態を問い合わせる
+    '引数　：　strStatus 状態("00" 待機、"03" 媒体あり、"2x" エラー)、strData1 センス、strData2 データ
+    '返り値：　0 ⇒ 処理なし、1 ⇒ 状態に応じて処理、2 ⇒ ビジー(排出中)、112 ⇒ DSR エラー、その他 ⇒ 応答なし
+    '-------------------------------------------------------------
+    Private Function Polling(ByRef strStatus As String, ByRef strData1 As String, ByRef strData2 As String) As Short
+        Dim shtRet As Short = SendCmd("SS", "", strData1, strStatus, strData2)
+        Select Case shtRet
+            Case RET_CRW_SUCCESS
+                If strStatus = "" Then Return 0
+                Return 1
+            Case RET_CRW_NAK, RET_CRW_BUSY
+                Return 2
+            Case Else
+                Return shtRet
+        End Select
     End Function
 End Class

@@ -88,6 +88,23 @@ Partial Public Class frmMT1070
 #Region "構造体　XML"
     '-----------------------------------------------------------------------
     '   XMLファイル構造体
+    Public Class XmlData
+        Public XmlPort As String                'COMポート番号
+        Public XmlBaudRate As String            '通信速度
+        Public Xml顧客マスター連動 As String    '1:顧客マスター(KMF)と連動
+        Public Xmlトラック As String            '書込みトラック
+        Public Xml初期化 As String              '初期化コマンド(MS)のパラメータ
+        Public Xml消去範囲 As String            '消去範囲(AS)のパラメータ
+        Public XmlPrint() As PrintInfo          '印字レイアウト(1行目〜)
+    End Class
+
+    '印字データ項目
+    Public Structure PrintInfo
+        Public strXpos As String
+        Public strYpos As String
+        Public str倍率 As String
+        Public strData As String
+    End Structure
 
     '-----------------------------------------------------------------------
     '   XMLファイル変数
@@ -279,6 +296,10 @@ Partial Public Class frmMT1070
     <DllImport("PCardRW32.dll", EntryPoint:="crwComDSRCTSsw")>
     Private Shared Function crwComDSRCTSsw(ByVal iPortNo As Short, ByVal iDSRCheck As Short, ByVal iCTSCheck As Short) As Short
     End Function
+
+    Public Delegate Sub ResponseEventDelegate(ByVal iPortNo As Short, ByVal pParam As Integer, ByVal lEvent As Integer)
+    Public Delegate Sub BinaryEventDelegate(ByVal iPortNo As Short, ByVal pParam As Integer, ByVal lEvent As Integer)
+    Public Delegate Sub CommEventDelegate(ByVal iPortNo As Short, ByVal pParam As Integer, ByVal lEvent As Integer)
 
     ''' <summary>
     ''' Native code calls this delegate later. Keep the instance in a field for as long as
