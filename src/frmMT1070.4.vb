@@ -9,7 +9,8 @@ Partial Public Class frmMT1070
 
     ''' <summary>
     ''' Handles one polled printer status and returns True only when polling should stop: after a
-    ''' card-out with mintOutCard = 2, or after the last card of a write run. Status "00" sets up
+    ''' card-out with mintOutCard = 2, after the last card of a write run, or when the next number
+    ''' would not fit item 1. Status "00" sets up
     ''' the track, "03" writes, reads or ejects the card, and any "2x" resets setup and sends
     ''' CMD_PA. strStatus must hold at least one character or Substring throws.
     ''' </summary>
@@ -97,6 +98,7 @@ Partial Public Class frmMT1070
                                     If (lngCode + 1).ToString.Length > txtDataItem1.MaxLength Then
                                         strMsg = "次の" & lblDataItem1.Text & "は 桁数オーバーになります            処理を中止します"
                                         MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                        Return True
                                     End If
                                     ' Example: MaxLength 8 and code 41 give "00000042". PadLeft
                                     ' does not shorten a longer value.

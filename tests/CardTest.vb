@@ -33,6 +33,16 @@ Public Class CardTest
             Assert.Equal(4, d.CardsOut().Length)
             Assert.StartsWith("T2:00050", d.CardsOut()(3))
             Assert.Equal("1", d.Form.lbl枚数.Text)
+
+            ' The run stops after 99999: the next number would not fit item 1.
+            d.Form.txt枚数.Text = "2"
+            d.Form.txtDataItem1.Text = "99999"
+            d.InsertCard("6")
+            d.InsertCard("7")
+            d.Run()
+            Assert.Equal(5, d.CardsOut().Length)
+            Assert.Equal({"次の顧客 コード:は 桁数オーバーになります            処理を中止します"}, d.Messages)
+            Assert.Equal("1", d.Form.lbl枚数.Text)
         End Using
     End Sub
 

@@ -115,35 +115,46 @@ Public Class StartTest
         End Using
     End Sub
 
-    ''' <summary>MT1070.exe started by mono from a copy of this folder; End stops the process.</summary>
-    Private Shared Function StartProgram(ByVal args As String, ByVal removeSettings As Boolean) As Process
+    ''' <summary>MT1070.exe started by mono from a copy of this folder, whose Ini folder prepare may change; End stops the process.</summary>
+    Private Shared Function StartProgram(ByVal args As String, Optional ByVal prepare As Action(Of String) = Nothing) As Process
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "mt1070run-" & Guid.NewGuid.ToString("N"))
         For Each f In IO.Directory.GetFiles(Driver.Bin, "*", IO.SearchOption.AllDirectories)
             Dim target = IO.Path.Combine(dir, f.Substring(Driver.Bin.Length).TrimStart("/"c))
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(target))
             IO.File.Copy(f, target)
         Next
-        If removeSettings Then IO.File.Delete(IO.Path.Combine(dir, "Ini", "MT1070_顧客カード発行.xml"))
+        If prepare IsNot Nothing Then prepare(IO.Path.Combine(dir, "Ini"))
         Return Process.Start(New ProcessStartInfo("mono", "MT1070.exe " & args) With {.WorkingDirectory = dir, .UseShellExecute = False})
     End Function
 
     <Fact>
     Public Sub SlashDEndsAtOnce()
-        Using p = StartProgram("/D", False)
+        Using p = StartProgram("/D")
             Assert.True(p.WaitForExit(20000))
             Assert.Equal(0, p.ExitCode)
+            IO.Directory.Delete(p.StartInfo.WorkingDirectory, True)
         End Using
     End Sub
 
     <Fact>
-    Public Sub MissingSettingsFileStopsTheStartAfterTheMessage()
-        Using p = StartProgram("", True)
-            ' The message box's OK button is the only window named OK; a click on it ends the program.
-            Using x = Process.Start(New ProcessStartInfo("bash", "-c ""w=$(timeout 30 xdotool search --sync --name '^OK$' | head -1) && xdotool mousemove --window $w 10 10 click 1""") With {.UseShellExecute = False})
-                x.WaitForExit()
-                Assert.Equal(0, x.ExitCode)
+    Public Sub MissingOrUnusableSettingsStopTheStartAfterTheMessage()
+        Dim missing As Action(Of String) = Sub(ini) IO.File.Delete(IO.Path.Combine(ini, "MT1070_顧客カード発行.xml"))
+        Dim noLayout As Action(Of String) = Sub(ini)
+                                                 Dim file = IO.Path.Combine(ini, "MT1070_顧客カード発行.xml")
+                                                 Dim doc = System.Xml.Linq.XDocument.Load(file)
+                                                 doc.Root.Element("XmlPrint").Remove()
+                                                 doc.Save(file)
+                                             End Sub
+        For Each prepare In {missing, noLayout}
+            Using p = StartProgram("", prepare)
+                ' The message box's OK button is the only window named OK; a click on it ends the program.
+                Using x = Process.Start(New ProcessStartInfo("bash", "-c ""w=$(timeout 30 xdotool search --sync --name '^OK$' | head -1) && xdotool mousemove --window $w 10 10 click 1""") With {.UseShellExecute = False})
+                    x.WaitForExit()
+                    Assert.Equal(0, x.ExitCode)
+                End Using
+                Assert.True(p.WaitForExit(20000))
+                IO.Directory.Delete(p.StartInfo.WorkingDirectory, True)
             End Using
-            Assert.True(p.WaitForExit(20000))
-        End Using
+        Next
     End Sub
 End Class
