@@ -361,7 +361,9 @@ Partial Public Class frmMT1070
                 ' The settings hold only the port number, so the label adds the "COM" prefix.
                 lblPortNum.Text = "COM" & mudtMyIni.XmlPort
                 lblBaudRate.Text = mudtMyIni.XmlBaudRate
-                ReadWriteMyIni(True)
+                If 0 <> ReadWriteMyIni(True) Then
+                    MessageBox.Show("設定ファイル(MT1070_顧客カード発行.xml)の保存に失敗しました。", "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
             End If
 
             InitFuncButtonDisp()

@@ -277,7 +277,7 @@ Partial Class frmMT1070
         Me.txtDataItem4.NnsExitCheck = True
         Me.txtDataItem4.NnsFormat = ""
         Me.txtDataItem4.NnsMaxByte = CType(32767, Short)
-        Me.txtDataItem4.NnsMaxValue = New Decimal(New Integer() {9999, 0, 0, 0})
+        Me.txtDataItem4.NnsMaxValue = New Decimal(New Integer() {99999999, 0, 0, 0})
         Me.txtDataItem4.NnsMinValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.txtDataItem4.NnsMode = NnsTextBox.NnsTextBox.USE_MODE.NUMBER
         Me.txtDataItem4.NnsMsg = "入力値が不正です"
