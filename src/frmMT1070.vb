@@ -336,6 +336,9 @@ Partial Public Class frmMT1070
 
 #End Region
 
+#Region "デザイナー"
+#End Region
+
 #Region "Windows フォーム デザイナで生成されたコード "
 
     'Form は、コンポーネント一覧に後処理を実行するために dispose をオーバーライドします。
