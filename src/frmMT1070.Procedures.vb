@@ -22,13 +22,10 @@ Partial Public Class frmMT1070
         Dim strMsgQ As String        '入力パラメータ
         Dim strMsgA As String        '出力パラメータ
         Dim strCmdSts As String      'コマンドステータス
-        Dim strSensorSts As String   'センサーステータス
         Dim strRcvDat As String      'レスポンスデータ
         Dim strMdlTrack As String
         Dim strInit As String        '初期化コマンド後に「H」+トラックをセット
         Dim strClear As String
-        Dim strTelephone As String
-        Dim strPostCD As String
         Dim strMsg As String
 
         strMdlTrack = Trim(mudtMyIni.Xmlトラック)
@@ -39,9 +36,8 @@ Partial Public Class frmMT1070
         intLen = txtDataItem1.MaxLength
         strMsgA = ""
         strCmdSts = ""
-        strTelephone = ""
+        strMsgQ = ""
         strRcvDat = ""
-        strPostCD = ""
         lngCode = 0
 
         Select Case strStatus.Substring(0, 1)
@@ -50,7 +46,7 @@ Partial Public Class frmMT1070
                     Case "00"
                         '正常終了
                         If mblnFirstTrack = 1 Then
-                            shtRet = SendCmd(CMD_CI, strTelephone, strMsgA, strCmdSts, strRcvDat)
+                            shtRet = SendCmd(CMD_CI, strMsgQ, strMsgA, strCmdSts, strRcvDat)
                         Else
                             shtRet = SendCmd("MS", strInit, strMsgA, strCmdSts, strRcvDat)
                             If strCmdSts = "90" Then
@@ -63,8 +59,8 @@ Partial Public Class frmMT1070
                     Case "03"
                         '媒体検知
                         If 0 < mintOutCard Then
-                            strTelephone = ""
-                            shtRet = SendCmd(CMD_CO, strTelephone, strMsgA, strCmdSts, strRcvDat)
+                            strMsgQ = ""
+                            shtRet = SendCmd(CMD_CO, strMsgQ, strMsgA, strCmdSts, strRcvDat)
                             If mintOutCard = 2 Then
                                 Return True
                             End If
@@ -139,7 +135,7 @@ Partial Public Class frmMT1070
                 ' Resetting the flag makes the next "00" rerun the MS/AS track setup.
                 mblnFirstTrack = 0
                 'ステータスエラー (回収あり)
-                shtRet = SendCmd(CMD_PA, strTelephone, strMsgA, strCmdSts, strRcvDat)
+                shtRet = SendCmd(CMD_PA, strMsgQ, strMsgA, strCmdSts, strRcvDat)
         End Select
 
         'レスポンスを表示
@@ -195,7 +191,6 @@ Partial Public Class frmMT1070
         Dim strMsgA As String        '出力パラメータ
         Dim strCmdSts As String      'コマンドステータス
         Dim strSensorSts As String   'センサーステータス
-        Dim strRcvDat As String      'レスポンスデータ
         Dim strMdlTrack As String
         Dim strWrite As String
         Dim strPrint As String
@@ -211,7 +206,6 @@ Partial Public Class frmMT1070
         strMsgA = ""
         strCmdSts = ""
         strSensorSts = ""
-        strMsgQ = ""
         shRet = SendCmd(CMD_PC, strMsgQ, strMsgA, strCmdSts, strSensorSts)
         DisplayStatus(shRet, strMsgA, strCmdSts, strSensorSts)
         If shRet <> 0 Or strCmdSts <> "90" Then
@@ -374,22 +368,21 @@ Partial Public Class frmMT1070
     '指定されたボタンを表示
     Private Sub ShowFuncButton(ByVal strShowBtn As String)
         Dim strFuncKey As String
-        Dim i As Integer
-        Dim ckyShow As Boolean
+        Dim blnShow As Boolean
         Dim btn As Button
         Dim lbl As Label
         'ファンクションキー
         strFuncKey = "123456789ABC"
-        ckyShow = False
+        blnShow = False
         btn = Nothing
         lbl = Nothing
 
         '登録されているファンクションキーをくり返し
         For Each c As Char In strFuncKey
             '登録されている場合，そのボタンを表示
-            ckyShow = False
+            blnShow = False
             If strShowBtn.IndexOf(c) >= 0 Then
-                ckyShow = True
+                blnShow = True
             End If
 
             Select Case c
@@ -431,8 +424,8 @@ Partial Public Class frmMT1070
                     lbl = lblFunc12
             End Select
 
-            btn.Visible = ckyShow
-            lbl.Visible = ckyShow
+            btn.Visible = blnShow
+            lbl.Visible = blnShow
         Next c
     End Sub
 
@@ -538,12 +531,11 @@ Partial Public Class frmMT1070
     Private Sub CopyToPrintString()
         Dim Msg As String
         Dim intLenFrom As Integer
-        Dim intLenTo As Integer
-        Dim Idx工事_年月 As Integer = txtPrint5.Text.IndexOf("点")
-        Dim lngKojiRyo As Integer
+        Dim intIdx点 As Integer = txtPrint5.Text.IndexOf("点")
+        Dim intPoint As Integer
 
         ' CInt throws when item 2 is beyond the Integer range.
-        lngKojiRyo = CInt(Val(txtDataItem2.Text))
+        intPoint = CInt(Val(txtDataItem2.Text))
         Dim wrk日付 As String
 
         wrk日付 = Val(txtDataItem3.Text).ToString("0000/00/00")
@@ -557,10 +549,10 @@ Partial Public Class frmMT1070
         ' 1,234". Text shorter than 8 makes intLenFrom negative and Substring throws. Rerunning
         ' replaces the same 8 characters.
         intLenFrom = Msg.Length - 8
-        Msg = lngKojiRyo.ToString("###,##0").PadLeft(8)
+        Msg = intPoint.ToString("###,##0").PadLeft(8)
         txtPrint5.Text = txtPrint5.Text.Substring(0, intLenFrom) & Msg
         ' 点 is appended again only when it was found after position 0.
-        If 0 < Idx工事_年月 Then
+        If 0 < intIdx点 Then
             txtPrint5.Text &= "点"
         End If
     End Sub
