@@ -508,7 +508,7 @@ Partial Public Class frmMT1070
 
         '通信ポートオープン
         shtRet = crwOpenPort(shtPort, intBaudRate, strDataBit, strParity)
-        If shtRet = 0 Then
+        If shtRet = RET_CRW_SUCCESS Then
             lblMessage.Text = "カードを挿入して下さい ．．．"
             WriteReadLoop()
             ' The port is closed on every way out of the loop before the buttons are restored.
@@ -592,7 +592,7 @@ Partial Public Class frmMT1070
                     ' A recorded eject request is used up by one response, so it does not carry
                     ' over to the next card.
                     mintOutCard = 0
-                Case 112
+                Case RET_CRW_ERR_DSR
                     strMsg = "接続信号(DSR)を確認出来ません。 " & vbCrLf & "カードリーダの電源 及び ケーブルを確認して下さい"
                     MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Do
@@ -662,7 +662,7 @@ Partial Public Class frmMT1070
 
     Private mblnCancel As Boolean = True
     Private mintOutCard As Integer = 0
-    Private mblnFirstTrack As Integer = 0      '1:トラック設定(MS/AS)済み
+    Private mintFirstTrack As Integer = 0      '1:トラック設定(MS/AS)済み
 
     Public Shared gshtPort As Short
 

@@ -45,14 +45,14 @@ Partial Public Class frmMT1070
                 Select Case strStatus
                     Case "00"
                         '正常終了
-                        If mblnFirstTrack = 1 Then
+                        If mintFirstTrack = 1 Then
                             shtRet = SendCmd(CMD_CI, strMsgQ, strMsgA, strCmdSts, strRcvDat)
                         Else
                             shtRet = SendCmd("MS", strInit, strMsgA, strCmdSts, strRcvDat)
                             If strCmdSts = "90" Then
                                 shtRet = SendCmd("AS", strClear, strMsgA, strCmdSts, strRcvDat)
                                 If strCmdSts = "90" Then
-                                    mblnFirstTrack = 1
+                                    mintFirstTrack = 1
                                 End If
                             End If
                         End If
@@ -119,7 +119,7 @@ Partial Public Class frmMT1070
                                 shtRet = SendCmd(CMD_DT, strInit, strMsgA, strCmdSts, strRcvDat)
 
                                 '読み取りデータをテキストボックスに設定
-                                If shtRet = 0 And strCmdSts = "90" Then
+                                If shtRet = RET_CRW_SUCCESS And strCmdSts = "90" Then
                                     DisplayCardDat(strRcvDat)
                                 Else
                                     strMsg = "カードの読取りに失敗しました。"
@@ -133,7 +133,7 @@ Partial Public Class frmMT1070
 
             Case Is = "2"
                 ' Resetting the flag makes the next "00" rerun the MS/AS track setup.
-                mblnFirstTrack = 0
+                mintFirstTrack = 0
                 'ステータスエラー (回収あり)
                 shtRet = SendCmd(CMD_PA, strMsgQ, strMsgA, strCmdSts, strRcvDat)
         End Select
@@ -208,7 +208,7 @@ Partial Public Class frmMT1070
         strSensorSts = ""
         shRet = SendCmd(CMD_PC, strMsgQ, strMsgA, strCmdSts, strSensorSts)
         DisplayStatus(shRet, strMsgA, strCmdSts, strSensorSts)
-        If shRet <> 0 Or strCmdSts <> "90" Then
+        If shRet <> RET_CRW_SUCCESS Or strCmdSts <> "90" Then
             'エラー
             Return shRet
         End If
@@ -217,7 +217,7 @@ Partial Public Class frmMT1070
         strMsgQ = ":" & strMdlTrack & "/" & strWrite
         shRet = SendCmd(CMD_WD, strMsgQ, strMsgA, strCmdSts, strSensorSts)
         DisplayStatus(shRet, strMsgA, strCmdSts, strSensorSts)
-        If shRet <> 0 Or strCmdSts <> "90" Then
+        If shRet <> RET_CRW_SUCCESS Or strCmdSts <> "90" Then
             'エラー
             Return shRet
         End If
@@ -225,7 +225,7 @@ Partial Public Class frmMT1070
         strMsgQ = ""
         shRet = SendCmd(CMD_WR, strMsgQ, strMsgA, strCmdSts, strSensorSts)
         DisplayStatus(shRet, strMsgA, strCmdSts, strSensorSts)
-        If shRet <> 0 Or strCmdSts <> "90" Then
+        If shRet <> RET_CRW_SUCCESS Or strCmdSts <> "90" Then
             'エラー
             Return shRet
         End If
@@ -233,7 +233,7 @@ Partial Public Class frmMT1070
         strMsgQ = ":0/" & strPrint
         shRet = SendCmd(CMD_PD, strMsgQ, strMsgA, strCmdSts, strSensorSts)
         DisplayStatus(shRet, strMsgA, strCmdSts, strSensorSts)
-        If shRet <> 0 Or strCmdSts <> "90" Then
+        If shRet <> RET_CRW_SUCCESS Or strCmdSts <> "90" Then
             'エラー
             Return shRet
         End If
@@ -241,7 +241,7 @@ Partial Public Class frmMT1070
         strMsgQ = ""
         shRet = SendCmd(CMD_PO, strMsgQ, strMsgA, strCmdSts, strSensorSts)
         DisplayStatus(shRet, strMsgA, strCmdSts, strSensorSts)
-        If shRet <> 0 Or strCmdSts <> "90" Then
+        If shRet <> RET_CRW_SUCCESS Or strCmdSts <> "90" Then
             'エラー
             Return shRet
         End If
