@@ -67,7 +67,7 @@ Partial Public Class frmMT1070
                             mintOutCard = 0
                         Else
                             '書込み
-                            If menmMode = frmMT1070.処理Mode.新規 Or menmMode = frmMT1070.処理Mode.再発行 Then
+                            If menmMode = 処理Mode.新規 Or menmMode = 処理Mode.再発行 Then
                                 ' CreateCard returns 2000 only when all five commands answered
                                 ' "90". On failure it returns the SendCmd code, which can be 0
                                 ' when only the status was wrong, so compare with 2000 and not
@@ -78,12 +78,12 @@ Partial Public Class frmMT1070
                                     ' CLng throws on empty or non-numeric text, so item 1 must
                                     ' hold digits here.
                                     lngCode = CLng(txtDataItem1.Text)
-                                    If Trim(mudtMyIni.Xml顧客マスター連動) = "1" And menmMode = frmMT1070.処理Mode.新規 Then
+                                    If Trim(mudtMyIni.Xml顧客マスター連動) = "1" And menmMode = 処理Mode.新規 Then
                                         InsertKMF(lngCode)
                                     End If
                                     ' Val gives 0 for empty or non-numeric text, so the run stops
                                     ' after one card. Reissue always makes exactly one card.
-                                    If intMakeCount >= Val(txt枚数.Text) Or menmMode = frmMT1070.処理Mode.再発行 Then
+                                    If intMakeCount >= Val(txt枚数.Text) Or menmMode = 処理Mode.再発行 Then
                                         Return True
                                     End If
 
@@ -101,7 +101,7 @@ Partial Public Class frmMT1070
                                     txtDataItem1.Text = (lngCode + 1).ToString.PadLeft(intLen, "0"c)
                                     txtPrint1.Text = txtDataItem1.Text
                                 Else
-                                    If menmMode = frmMT1070.処理Mode.新規 Then
+                                    If menmMode = 処理Mode.新規 Then
                                         strMsg = "カードの新規作成に失敗しました。"
                                     Else
                                         strMsg = "カードの再発行に失敗しました。"
@@ -475,7 +475,7 @@ Partial Public Class frmMT1070
     ''' Only in reissue mode: Enter clears items 2 to 4 and moves focus to the lookup button.
     ''' </summary>
     Private Sub txtDataItem1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDataItem1.KeyDown
-        If menmMode = frmMT1070.処理Mode.再発行 And e.KeyCode = Keys.Enter Then
+        If menmMode = 処理Mode.再発行 And e.KeyCode = Keys.Enter Then
             '登録顧客データの取得
             ClearDisplayCardDat(False) 'CLEAR関数を未実行の時はここでｸﾘﾔー
             ActiveControl = btnKMF
