@@ -1,4 +1,4 @@
-''' <summary>Issue "Card reader": issue, reissue, read, eject and a port without a reader, with stubs/pcardrw32.c.</summary>
+''' <summary>Card reader: issue, reissue, read, eject and a port without a reader, with stubs/pcardrw32.c.</summary>
 Public Class CardTest
 
     Private Shared ReadOnly Today As String = Now.ToString("yyyyMMdd")

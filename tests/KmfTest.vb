@@ -1,4 +1,4 @@
-''' <summary>Issue "Customer master KMF on PostgreSQL": next number at start and F11, lookup for reissue.</summary>
+''' <summary>Customer master KMF on PostgreSQL: next number at start and F11, lookup for reissue.</summary>
 Public Class KmfTest
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Issue "Build and start MT1070": start, modes, F4 通信設定, F1 終了.</summary>
+''' <summary>Start, modes, F4 通信設定, F1 終了.</summary>
 Public Class StartTest
 
     <Fact>
